@@ -1,0 +1,361 @@
+Option Strict On
+Option Explicit On 
+Imports System.IO
+Imports System.Text
+Imports System.Reflection
+Imports System.Net
+Imports Meltatro.Network.DNS
+Imports Meltatro.Network.IPM
+
+Partial Public Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Private Sub cmdOtherLGGenerate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOtherLGGenerate.Click
+        Try
+            ' The status text goes inside a single-quoted script string within a double-quoted
+            ' attribute, so it must contain neither quote character.
+            txtOtherLGRes.Text = "<a href=""" & txtOtherLGURL.Text & """" & _
+            " onmouseover=""window.status='" & txtOtherLGText.Text & "';return true;""" & _
+            " onmouseout=""window.status=''"">" & txtOtherLGLinkText.Text & "</a>"
+        Catch ex As Exception
+            ' Trace output is written only when the level is above Off.
+            If GS.Level > TraceLevel.Off Then
+                Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
+            End If
+        End Try
+    End Sub
+
+    Private Sub cmdOtherBmGGenerate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOtherBmGGenerate.Click
+        Dim strResult As String
+        Try
+            strResult &= "<script language=""javascript"">" & vbCrLf
+            strResult &= " if (navigator.appName == ""Microsoft Internet Explorer"") {" & vbCrLf
+            ' Single quotes are backslash-escaped because the link markup sits inside a
+            ' single-quoted document.write string. The generated script emits the bookmark link
+            ' only for Internet Explorer.
+            strResult &= "  document.write('<a href=""javascript:window.external.AddFavorite(\'" & txtOtherBmGURL.Text & "\',\'" & _
+                txtOtherBmGDesc.Text & "\')""" & ">" & txtOtherBmGText.Text & "</a>')" & vbCrLf
+            strResult &= " }" & vbCrLf
+            strResult &= " --->" & vbCrLf
+            strResult &= "</script>" & vbCrLf
+            txtOtherBmGRes.Text = strResult
+        Catch ex As Exception
+            If GS.Level > TraceLevel.Off Then
+                Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
+            End If
+        End Try
+    End Sub
+
+    Private Sub cmdOtherIPConv_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOtherIPConv.Click
+        Dim theIPAddress As IPAddress, newIP As Long
+        Dim theCleanLong As Byte()
+        Dim theNewLong As UInt32
+        Try
+            Busy(True)
+            Try
+                ' A dot in the input decides the direction. Text without a dot must parse as
+                ' UInt32 (0 to 4294967295). Anything else lands in the inner handler and shows the
+                ' invalid-address message.
+                If InStr(txtOtherIPConv.Text, ".") <> 0 Then
+                    'the user asked to convert an ip address to a long
+                    theIPAddress = IPAddress.Parse(txtOtherIPConv.Text)
+                    newIP = CLng(theIPAddress.GetAddressBytes(0) * 16777216.0# + theIPAddress.GetAddressBytes(1) * 65536.0# + theIPAddress.GetAddressBytes(2) * 256.0# + theIPAddress.GetAddressBytes(3))
+                    txtOtherIPConv.Text = newIP.ToString
+                Else
+                    'the user asked to convert a long to an ip address
+                    theNewLong = UInt32.Parse(txtOtherIPConv.Text)
+                    theCleanLong = System.BitConverter.GetBytes(theNewLong)
+                    ' Str puts a leading space before non-negative numbers, so each part is
+                    ' trimmed.
+                    txtOtherIPConv.Text = Trim(Str(theCleanLong(3))) & "." & Trim(Str(theCleanLong(2))) & "." & Trim(Str(theCleanLong(1))) & "." & Trim(Str(theCleanLong(0)))
+                End If
+            Catch ex As Exception
+                If GS.Level > TraceLevel.Off Then
+                    Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source & "Query String: " & txtOtherIPConv.Text)
+                End If
+                MessageBox.Show("That address is not valid.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            End Try
+            ' This sits outside the inner Try, so the cursor and status are reset even after a
+            ' parse failure.
+            Busy(False)
+        Catch ex As Exception
+            If GS.Level > TraceLevel.Off Then
+                Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
+            End If
+        End Try
+    End Sub
+
+    Private Sub tmrAboutGfx_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrAboutGfx.Tick
+        Dim strTitle As String, sizTextSize As SizeF, pntStartPoint As PointF, pntFirstPoint As PointF, pntSecondPoint As PointF
+        Dim objFont As Font, objGraphics As Graphics, brsGradient As Drawing2D.LinearGradientBrush
+        Try
+            ' Text drawn on CreateGraphics is not kept across repaints, so it is redrawn on every
+            ' tick.
+            objGraphics = lblAboutTitle.CreateGraphics()
+            objGraphics.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
+            objFont = New Font("Verdana", 32, FontStyle.Bold, GraphicsUnit.Point)
+            strTitle = "Meltatro's NetChecker"
+            sizTextSize = objGraphics.MeasureString(strTitle, objFont)
+            ' Centres the title horizontally in the label.
+            pntStartPoint = New PointF((lblAboutTitle.ClientSize.Width - sizTextSize.Width) / 2, 0)
+            pntFirstPoint = New PointF(0, 0)
+            ' Moving the second gradient point sideways each tick changes the gradient angle,
+            ' which animates the title colours.
+            pntSecondPoint = New PointF(intCurrentGradientShift, 100)
+            brsGradient = New Drawing2D.LinearGradientBrush(pntFirstPoint, pntSecondPoint, Color.Blue, Me.BackColor)
+            objGraphics.DrawString(strTitle, objFont, brsGradient, pntStartPoint)
+            objGraphics.Dispose()
+            intCurrentGradientShift += intGradiantStep
+            ' The bounds are compared with equality. They must be reachable from the start value
+            ' in steps of 5, or the direction never reverses.
+            If intCurrentGradientShift = intAbtAminGradientShiftMax Then
+                intGradiantStep = -5
+            ElseIf intCurrentGradientShift = intAbtAminGradientShiftMin Then
+                intGradiantStep = 5
+            End If
+        Catch ex As Exception
+            If GS.Level > TraceLevel.Off Then
+                Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
+            End If
+        End Try
+    End Sub
+
+    Private Sub txtDNSAddress_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtDNSAddress.KeyPress
+        Try
+            ' Enter runs the matching lookup. Marking the key handled stops it reaching the text
+            ' box.
+            If e.KeyChar = ControlChars.Cr Then
+                e.Handled = True
+                ' Focus moves to the button first, so the text box gives up focus before the click
+                ' runs.
+                cmdDNSLookup.Focus()
+                cmdDNSLookup.PerformClick()
+            End If
+        Catch ex As Exception
+            If GS.Level > TraceLevel.Off Then
+                Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
+            End If
+        End Try
+    End Sub
+
+    Private Sub txtWhoisAddress_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtWhoisAddress.KeyPress
+        Try
+            If e.KeyChar = ControlChars.Cr Then
+                e.Handled = True
+                cmdWhoisLookup.Focus()
+                cmdWhoisLookup.PerformClick()
+            End If
+        Catch ex As Exception
+            If GS.Level > TraceLevel.Off Then
+                Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
+            End If
+        End Try
+    End Sub
+
+    Private Sub txtHTMLAddress_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtHTMLAddress.KeyPress
+        Try
+            If e.KeyChar = ControlChars.Cr Then
+                e.Handled = True
+                cmdHTMLLookup.Focus()
+                cmdHTMLLookup.PerformClick()
+            End If
+        Catch ex As Exception
+            If GS.Level > TraceLevel.Off Then
+                Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
+            End If
+        End Try
+    End Sub
+
+    Private Sub txtPingAddress_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtPingAddress.KeyPress
+        Try
+            If e.KeyChar = ControlChars.Cr Then
+                e.Handled = True
+                cmdPingGo.Focus()
+                cmdPingGo.PerformClick()
+            End If
+        Catch ex As Exception
+            If GS.Level > TraceLevel.Off Then
+                Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
+            End If
+        End Try
+    End Sub
+
+    Private Sub txtOtherIPConv_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtOtherIPConv.KeyPress
+        Try
+            If e.KeyChar = ControlChars.Cr Then
+                e.Handled = True
+                cmdOtherIPConv.Focus()
+                cmdOtherIPConv.PerformClick()
+            End If
+        Catch ex As Exception
+            If GS.Level > TraceLevel.Off Then
+                Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
+            End If
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Runs on every activation, so returning to the window puts the caret back in the DNS box when
+    ''' that tab is showing.
+    ''' </summary>
+    Private Sub frmMain_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+        Try
+            If tabMain.SelectedTab Is tabpDNSInfo Then
+                txtDNSAddress.Focus()
+            End If
+        Catch ex As Exception
+            If GS.Level > TraceLevel.Off Then
+                Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
+            End If
+        End Try
+    End Sub
+
+    '------------------------------------------------------------------------------
+    '    Function:	Busy()
+    '    Purpose:   shows or hides busy cursor
+    '------------------------------------------------------------------------------
+    Private Sub Busy(ByVal IsBusy As Boolean)
+        Try
+            If IsBusy = True Then
+                sbrpStatus.Text = "Working..."
+                Cursor = Cursors.WaitCursor
+            Else
+                Cursor = Cursors.Default
+                sbrpStatus.Text = "Ready..."
+            End If
+        Catch ex As Exception
+            If GS.Level > TraceLevel.Off Then
+                Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
+            End If
+        End Try
+    End Sub
+
+End Class
+
+#Region "trace system"
+''' <summary>
+''' Prefixes every written message with a timestamp and the calling method's signature.
+''' </summary>
+Public Class EnhancedTraceListener
+    Inherits System.Diagnostics.TextWriterTraceListener
+
+    Public Sub New(ByVal stream As IO.Stream, ByVal name As String)
+        MyBase.New(stream, name)
+    End Sub
+
+    Public Sub New(ByVal stream As IO.Stream)
+        MyBase.New(stream)
+    End Sub
+
+    Public Sub New(ByVal fileName As String, ByVal name As String)
+        MyBase.New(fileName, name)
+    End Sub
+
+    Public Sub New(ByVal fileName As String)
+        MyBase.New(fileName)
+    End Sub
+
+    Public Sub New(ByVal writer As IO.TextWriter, ByVal name As String)
+        MyBase.New(writer, name)
+    End Sub
+
+    Public Sub New(ByVal writer As IO.TextWriter)
+        MyBase.New(writer)
+    End Sub
+
+    Public Overrides Sub Write(ByVal message As String)
+        ' The preamble is built on every call, so each Write also records the calling method.
+        MyBase.Write(GetPreambleMessage & message)
+    End Sub
+
+    Public Overrides Sub WriteLine(ByVal message As String)
+        MyBase.WriteLine(GetPreambleMessage & message)
+    End Sub
+
+    Private Function GetPreambleMessage() As String
+        Try
+            Dim sb As New Text.StringBuilder
+            Dim st As New Diagnostics.StackTrace
+            Dim iLoop As Integer = 0
+            Dim sf As Diagnostics.StackFrame
+            Dim mi As Reflection.MethodBase
+            Dim sType As String
+
+            iLoop = 0
+            ' Frame 0 is this method. The loop walks outward past framework and listener frames to
+            ' reach the method that called Trace. If the stack runs out, the exception is
+            ' swallowed and no preamble is added.
+            Do
+                iLoop += 1
+                sf = st.GetFrame(iLoop)
+                mi = sf.GetMethod
+                sType = mi.ReflectedType.FullName
+            Loop While sType.StartsWith("System") Or sType.EndsWith("EnhancedTraceListener")
+
+            ' Prefix format is day/month/year with a 12-hour clock and AM/PM, then the caller as
+            ' Type.Method(ParamType name, ...).
+            sb.Append(Format(Date.Now, "dd/MM/yyyy hh:mm:ss tt"))
+            sb.Append(": ")
+            sb.Append(sType)
+            sb.Append(".")
+            sb.Append(mi.Name)
+            sb.Append("(")
+            Dim pi() As Reflection.ParameterInfo = mi.GetParameters
+            For iLoop = 0 To pi.Length - 1
+                sb.Append(pi(iLoop).ParameterType.Name)
+                sb.Append(" ")
+                sb.Append(pi(iLoop).Name)
+                If iLoop <> pi.Length - 1 Then
+                    sb.Append(", ")
+                End If
+            Next
+            sb.Append("): ")
+            Return sb.ToString
+        Catch ex As Exception
+            'Exit quietly
+        End Try
+    End Function
+
+End Class
+#End Region
+
+
+#Region "cTime"
+Public Class cTime
+
+    Private Declare Function QueryPerformanceCounter Lib "kernel32" (ByRef lpPerformanceCount As Long) As Integer
+    Private Declare Function QueryPerformanceFrequency Lib "kernel32" (ByRef lpFrequency As Long) As Integer
+
+    Private lPerfFreq As Long
+    Private lStartTime As Long
+
+    Public Function Start() As Boolean
+        Try
+            ' Returns False when no high-resolution counter is available. The start count is still
+            ' read.
+            Start = QueryPerformanceFrequency(lPerfFreq) <> 0
+            QueryPerformanceCounter(lStartTime)
+        Catch ex As Exception
+            If GS.Level > TraceLevel.Off Then
+                Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
+            End If
+        End Try
+    End Function
+
+    Public Function Finish() As Double
+        Try
+            Dim lStopTime As Long
+            QueryPerformanceCounter(lStopTime)
+            ' Counter ticks divided by ticks per second, times 1000, gives milliseconds. For
+            ' example, 30000 ticks at 3000000 per second is 10 ms. Before Start the frequency is
+            ' zero, so the division yields infinity or NaN rather than an exception.
+            Finish = 1000.0# * ((lStopTime - lStartTime) / lPerfFreq)
+        Catch ex As Exception
+            If GS.Level > TraceLevel.Off Then
+                Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
+            End If
+        End Try
+    End Function
+
+End Class
+#End Region
