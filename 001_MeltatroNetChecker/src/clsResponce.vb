@@ -5,6 +5,12 @@ Public Class clsResponce
     Private mtxtRes As TextBox
     Public Sub Write(Optional ByVal strMsg As String = "")
         Try
+            ' Lookups write from their own threads; the box's thread appends the text, in the
+            ' DoEvents loop it runs while it waits for them.
+            If Me.mtxtRes.InvokeRequired Then
+                Me.mtxtRes.Invoke(New Action(Of String)(AddressOf Write), strMsg)
+                Exit Sub
+            End If
             With Me.mtxtRes
                 .Text = .Text & strMsg & vbCrLf
             End With
