@@ -1,8 +1,5 @@
 Imports Meltatro.NetChecker
 
-' Forms on several threads at once are not safe under Mono.
-<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
-
 ''' <summary>
 ''' Shows the main form and finds its controls by name, so that tests use it as a user does.
 ''' </summary>
