@@ -35,4 +35,15 @@ Public Class WhoisTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub RefusedConnectionWritesLookupError()
+        Using d As New MainFormDriver
+            d.SelectTab("tabMain", "tabpWhois")
+            d.Ctl("cboWhoisServer").Text = "localhost"
+            d.Ctl("txtWhoisAddress").Text = "example.test"
+            d.Ctl("cmdWhoisLookup").PerformClick()
+            Assert.StartsWith("Lookup Error:", d.Ctl("txtWhoisResults").Text)
+        End Using
+    End Sub
+
 End Class
