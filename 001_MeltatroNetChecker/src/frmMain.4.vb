@@ -197,7 +197,6 @@ Partial Public Class frmMain
             ' IPAddress.Parse throws if the combo text is not an address. The Catch below logs it
             ' and leaves PM as it was.
             PM = New Meltatro.Network.PacketMonitor.PacketMonitor(IPAddress.Parse(Me.cboPacketIPs.Text))
-            AddHandler PM.NewPacket, AddressOf PM_NewPacket
         Catch ex As Exception
             If GS.Level >= 1 Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
         End Try
