@@ -46,6 +46,18 @@ Public Class LookupTests
     End Sub
 
     <Fact>
+    Public Sub PingOfANameThatCannotResolveLeavesNoRawSocketOpen()
+        Using d As New MainFormDriver
+            d.SelectTab("tabMain", "tabpPing")
+            d.Ctl("txtPingAddress").Text = "nothing.invalid"
+            Dim rawSockets As Integer = File.ReadAllLines("/proc/net/raw").Length
+            d.Ctl("cmdPingGo").PerformClick()
+            Assert.Equal(4, Split(d.Ctl("txtPingResults").Text, "An Error occured: ").Length - 1)
+            Assert.Equal(rawSockets, File.ReadAllLines("/proc/net/raw").Length)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ViewHTMLShowsHeadersThenBody()
         Dim port As Integer
         Dim probe As New TcpListener(IPAddress.Loopback, 0)

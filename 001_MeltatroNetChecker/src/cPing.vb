@@ -285,6 +285,8 @@ Public Class cPing
 
             Catch ex As Exception
                 m_sErrDesc = ex.Message
+            Finally
+                If Not oSocket Is Nothing Then oSocket.Close()
             End Try
 
         Catch ex As Exception
