@@ -34,6 +34,9 @@ Public Class OtherToolsTests
             d.Ctl("txtOtherHTMLEncode").Text = "AB"
             d.Ctl("cmdOtherHTMLEncode").PerformClick()
             Assert.Contains("document.write(unescape(""%41%42""))", d.Ctl("txtOtherHTMLEncode").Text)
+            d.Ctl("txtOtherHTMLEncode").Text = "é€"
+            d.Ctl("cmdOtherHTMLEncode").PerformClick()
+            Assert.Contains("document.write(unescape(""%E9%u20AC""))", d.Ctl("txtOtherHTMLEncode").Text)
         End Using
     End Sub
 
