@@ -139,11 +139,9 @@ Public Class PingI
             ' NaN rather than throwing.
             Result.Write("    Packets: Sent = " & i.ToString & ", Received = " & (i - numLost).ToString & ", Lost = " & numLost.ToString & " (" & (((numLost / i) * 100).ToString) & "% loss),")
             Result.Write("Approximate round trip times in milli-seconds:")
-            ' Average uses integer division and drops the remainder, and the divisor counts lost
-            ' packets too. Replies of 10, 11 and 12 ms out of 3 sent give 33 \ 3 = 11. With 0 sent
-            ' this throws DivideByZeroException, this line is not written, and the error reaches
-            ' only the trace log.
-            Result.Write("    Minimum = " & maxTime.ToString & "ms, Maximum = " & minTime.ToString & "ms, Average = " & (sumTimes \ i).ToString & "ms")
+            ' Average uses integer division over the replies received and drops the remainder.
+            ' Replies of 10, 11 and 12 ms give 33 \ 3 = 11. With no reply it prints 0.
+            Result.Write("    Minimum = " & maxTime.ToString & "ms, Maximum = " & minTime.ToString & "ms, Average = " & If(i > numLost, sumTimes \ (i - numLost), 0).ToString & "ms")
         Catch ex As Exception
             If GS.Level >= 1 Then
                 Trace.WriteLine("Error: " & ex.Message & _
