@@ -121,6 +121,8 @@ Public Class GetHTML
                 Result.Write("Lookup Error:")
                 Result.Write("   Source : " & ex.Source)
                 Result.Write("   Message : " & ex.Message)
+            Finally
+                If Not httpResponseStream Is Nothing Then httpResponseStream.Dispose()
             End Try
 
             Exit Sub
