@@ -105,6 +105,8 @@ Partial Public Class frmMain
             brsGradient = New Drawing2D.LinearGradientBrush(pntFirstPoint, pntSecondPoint, Color.Blue, Me.BackColor)
             objGraphics.DrawString(strTitle, objFont, brsGradient, pntStartPoint)
             objGraphics.Dispose()
+            objFont.Dispose()
+            brsGradient.Dispose()
             intCurrentGradientShift += intGradiantStep
             ' The bounds are compared with equality. They must be reachable from the start value
             ' in steps of 5, or the direction never reverses.
