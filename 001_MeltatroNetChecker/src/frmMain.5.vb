@@ -13,9 +13,10 @@ Partial Public Class frmMain
     Private Sub cmdOtherLGGenerate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOtherLGGenerate.Click
         Try
             ' The status text goes inside a single-quoted script string within a double-quoted
-            ' attribute, so it must contain neither quote character.
+            ' attribute, so its single quotes are backslash-escaped and it must contain no double
+            ' quote.
             txtOtherLGRes.Text = "<a href=""" & txtOtherLGURL.Text & """" & _
-            " onmouseover=""window.status='" & txtOtherLGText.Text & "';return true;""" & _
+            " onmouseover=""window.status='" & txtOtherLGText.Text.Replace("'", "\'") & "';return true;""" & _
             " onmouseout=""window.status=''"">" & txtOtherLGLinkText.Text & "</a>"
         Catch ex As Exception
             ' Trace output is written only when the level is above Off.
@@ -31,10 +32,11 @@ Partial Public Class frmMain
             strResult &= "<script language=""javascript"">" & vbCrLf
             strResult &= " if (navigator.appName == ""Microsoft Internet Explorer"") {" & vbCrLf
             ' Single quotes are backslash-escaped because the link markup sits inside a
-            ' single-quoted document.write string. The generated script emits the bookmark link
-            ' only for Internet Explorer.
-            strResult &= "  document.write('<a href=""javascript:window.external.AddFavorite(\'" & txtOtherBmGURL.Text & "\',\'" & _
-                txtOtherBmGDesc.Text & "\')""" & ">" & txtOtherBmGText.Text & "</a>')" & vbCrLf
+            ' single-quoted document.write string; those in the URL and description sit in the
+            ' AddFavorite strings within it as well, so they are escaped twice. The generated
+            ' script emits the bookmark link only for Internet Explorer.
+            strResult &= "  document.write('<a href=""javascript:window.external.AddFavorite(\'" & txtOtherBmGURL.Text.Replace("'", "\\\'") & "\',\'" & _
+                txtOtherBmGDesc.Text.Replace("'", "\\\'") & "\')""" & ">" & txtOtherBmGText.Text.Replace("'", "\'") & "</a>')" & vbCrLf
             strResult &= " }" & vbCrLf
             strResult &= " --->" & vbCrLf
             strResult &= "</script>" & vbCrLf
