@@ -27,14 +27,16 @@ Module modCommon
         Try
             Dim strHTML1 As String
             Dim intCounter As Integer
+            Dim intCode As Integer
             For intCounter = 1 To Len(strString)
                 ' Each character becomes % plus two hex digits of its code, e.g. "A" gives %41, or
-                ' %u plus four when the code is above FF, e.g. the euro sign gives %u20AC. An empty input
-                ' gives unescape("").
-                If AscW(Mid(strString, intCounter, 1)) > &HFF Then
-                    strHTML1 = strHTML1 + "%u" + Right("000" & Hex(AscW(Mid(strString, intCounter, 1))), 4)
+                ' %u plus four when the code is above FF, e.g. the euro sign gives %u20AC. An
+                ' empty input gives unescape("").
+                intCode = AscW(Mid(strString, intCounter, 1))
+                If intCode > &HFF Then
+                    strHTML1 = strHTML1 + "%u" + Right("000" & Hex(intCode), 4)
                 Else
-                    strHTML1 = strHTML1 + "%" + Right("0" & Hex(AscW(Mid(strString, intCounter, 1))), 2)
+                    strHTML1 = strHTML1 + "%" + Right("0" & Hex(intCode), 2)
                 End If
             Next
             Dim strResult As String
