@@ -65,7 +65,7 @@ Public Class cPing
             m_wPacketLen = 0
             m_iSocketErr = 0
         Catch ex As Exception
-            If GS.Level >= DebugLevel.errors Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
+            If GS.Level >= TraceLevel.Error Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
         End Try
 
     End Sub
@@ -74,7 +74,7 @@ Public Class cPing
             Try
                 Return m_wPacketLen
             Catch ex As Exception
-                If GS.Level >= DebugLevel.errors Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
+                If GS.Level >= TraceLevel.Error Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
             End Try
 
         End Get
@@ -84,7 +84,7 @@ Public Class cPing
             Try
                 Return m_sDestIP
             Catch ex As Exception
-                If GS.Level >= DebugLevel.errors Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
+                If GS.Level >= TraceLevel.Error Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
             End Try
 
         End Get
@@ -94,7 +94,7 @@ Public Class cPing
             Try
                 Return m_sSourceIP
             Catch ex As Exception
-                If GS.Level >= DebugLevel.errors Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
+                If GS.Level >= TraceLevel.Error Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
             End Try
 
         End Get
@@ -104,7 +104,7 @@ Public Class cPing
             Try
                 Return m_wSequence
             Catch ex As Exception
-                If GS.Level >= DebugLevel.errors Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
+                If GS.Level >= TraceLevel.Error Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
             End Try
 
         End Get
@@ -118,7 +118,7 @@ Public Class cPing
             Try
                 Return m_bTtl
             Catch ex As Exception
-                If GS.Level >= DebugLevel.errors Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
+                If GS.Level >= TraceLevel.Error Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
             End Try
 
         End Get
@@ -126,7 +126,7 @@ Public Class cPing
             Try
                 m_bTtl = Value
             Catch ex As Exception
-                If GS.Level >= DebugLevel.errors Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
+                If GS.Level >= TraceLevel.Error Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
             End Try
 
         End Set
@@ -136,7 +136,7 @@ Public Class cPing
             Try
                 Return m_sErrDesc
             Catch ex As Exception
-                If GS.Level >= DebugLevel.errors Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
+                If GS.Level >= TraceLevel.Error Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
             End Try
 
         End Get
@@ -149,7 +149,7 @@ Public Class cPing
             Try
                 Return m_iSocketErr
             Catch ex As Exception
-                If GS.Level >= DebugLevel.errors Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
+                If GS.Level >= TraceLevel.Error Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
             End Try
 
         End Get
@@ -159,7 +159,7 @@ Public Class cPing
             Try
                 Return m_iPingTime
             Catch ex As Exception
-                If GS.Level >= DebugLevel.errors Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
+                If GS.Level >= TraceLevel.Error Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
             End Try
 
         End Get
@@ -290,7 +290,7 @@ Public Class cPing
             End Try
 
         Catch ex As Exception
-            If GS.Level >= DebugLevel.errors Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
+            If GS.Level >= TraceLevel.Error Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
         End Try
 
     End Function
@@ -320,7 +320,7 @@ Public Class cPing
             b(2) = lCheckSum And &HFF
             b(3) = (lCheckSum And &HFF00) >> 8
         Catch ex As Exception
-            If GS.Level >= DebugLevel.errors Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
+            If GS.Level >= TraceLevel.Error Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
         End Try
 
     End Function
@@ -343,7 +343,7 @@ Public Class cPing
             oHandle.Free()
             Return True
         Catch ex As Exception
-            If GS.Level >= DebugLevel.errors Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
+            If GS.Level >= TraceLevel.Error Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
         End Try
 
     End Function
@@ -364,7 +364,7 @@ Public Class cPing
             oHandle.Free()
             Return True
         Catch ex As Exception
-            If GS.Level >= DebugLevel.errors Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
+            If GS.Level >= TraceLevel.Error Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
         End Try
 
     End Function
@@ -404,7 +404,7 @@ Public Class cPing
                 Case Else : GetICMPTypeDesc = "Reserved"
             End Select
         Catch ex As Exception
-            If GS.Level >= DebugLevel.errors Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
+            If GS.Level >= TraceLevel.Error Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
         End Try
 
     End Function
@@ -451,7 +451,7 @@ Public Class cPing
                     End Select
             End Select
         Catch ex As Exception
-            If GS.Level >= DebugLevel.errors Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
+            If GS.Level >= TraceLevel.Error Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
         End Try
 
     End Function
@@ -476,7 +476,7 @@ Public Class cPing
                 Case Else : Protocol = "Unknown Protocol"
             End Select
         Catch ex As Exception
-            If GS.Level >= DebugLevel.errors Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
+            If GS.Level >= TraceLevel.Error Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
         End Try
 
     End Function

@@ -17,7 +17,7 @@ Public Class clsResponce
             ' DoEvents lets the text box repaint while long work runs on the UI thread.
             System.Windows.Forms.Application.DoEvents()
         Catch ex As Exception
-            If GS.Level >= DebugLevel.errors Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
+            If GS.Level >= TraceLevel.Error Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
 
         End Try
     End Sub
@@ -26,7 +26,7 @@ Public Class clsResponce
             Try
                 Me.mtxtRes = Value
             Catch ex As Exception
-                If GS.Level >= DebugLevel.errors Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
+                If GS.Level >= TraceLevel.Error Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
             End Try
 
         End Set

@@ -178,9 +178,9 @@ Partial Public Class frmMain
         Catch ex As Exception
             ' The exception is logged, not rethrown, so the form is still created even if
             ' InitializeComponent stopped partway. Any field it had not yet assigned stays
-            ' Nothing. The line is written only when GS.Level is at least EventLevel.Trace;
+            ' Nothing. The line is written only when GS.Level is at least TraceLevel.Error;
             ' otherwise the error leaves no record.
-            If GS.Level >= EventLevel.Trace Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
+            If GS.Level >= TraceLevel.Error Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
         End Try
 
     End Sub
@@ -209,7 +209,7 @@ Partial Public Class frmMain
         Catch ex As Exception
             ' A failure during disposal is logged the same way as in the constructor and then
             ' discarded, so Dispose always returns normally.
-            If GS.Level >= EventLevel.Trace Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
+            If GS.Level >= TraceLevel.Error Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
         End Try
     End Sub
 
