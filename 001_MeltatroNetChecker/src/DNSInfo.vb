@@ -13,7 +13,7 @@ Public Class Domain2IP
             Try
                 Address = mstrAddress
             Catch ex As Exception
-                If GS.Level >= 1 Then
+                If GS.Level >= TraceLevel.Error Then
                     Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
                 End If
             End Try
@@ -22,7 +22,7 @@ Public Class Domain2IP
             Try
                 mstrAddress = value
             Catch ex As Exception
-                If GS.Level >= 1 Then
+                If GS.Level >= TraceLevel.Error Then
                     Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
                 End If
             End Try
@@ -33,7 +33,7 @@ Public Class Domain2IP
             Try
                 Output = mtxtRes
             Catch ex As Exception
-                If GS.Level >= 1 Then
+                If GS.Level >= TraceLevel.Error Then
                     Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
                 End If
             End Try
@@ -42,7 +42,7 @@ Public Class Domain2IP
             Try
                 mtxtRes = value
             Catch ex As Exception
-                If GS.Level >= 1 Then
+                If GS.Level >= TraceLevel.Error Then
                     Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
                 End If
             End Try
@@ -81,28 +81,28 @@ Public Class Domain2IP
                     Result.Write(ips(i).ToString())
                 Next
             Catch ex As SocketException
-                If GS.Level >= 1 Then
+                If GS.Level >= TraceLevel.Error Then
                     Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
                 End If
                 Result.Write("Lookup Error:")
                 Result.Write("   Source : " + ex.Source)
                 Result.Write("   Message : " + ex.Message)
             Catch ex As ArgumentNullException
-                If GS.Level >= 1 Then
+                If GS.Level >= TraceLevel.Error Then
                     Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
                 End If
                 Result.Write("Lookup Error:")
                 Result.Write("   Source : " + ex.Source)
                 Result.Write("   Message : " + ex.Message)
             Catch ex As NullReferenceException
-                If GS.Level >= 1 Then
+                If GS.Level >= TraceLevel.Error Then
                     Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
                 End If
                 Result.Write("Lookup Error:")
                 Result.Write("   Source : " + ex.Source)
                 Result.Write("   Message : " + ex.Message)
             Catch ex As Exception
-                If GS.Level >= 1 Then
+                If GS.Level >= TraceLevel.Error Then
                     Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
                 End If
                 Result.Write("Lookup Error:")
@@ -110,7 +110,7 @@ Public Class Domain2IP
                 Result.Write("   Message : " + ex.Message)
             End Try
         Catch ex As Exception
-            If GS.Level >= 1 Then
+            If GS.Level >= TraceLevel.Error Then
                 Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
             End If
         End Try
@@ -135,7 +135,7 @@ Public Class DNSHostInfo
             Try
                 Address = mstrAddress
             Catch ex As Exception
-                If GS.Level >= 1 Then
+                If GS.Level >= TraceLevel.Error Then
                     Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
                 End If
             End Try
@@ -144,7 +144,7 @@ Public Class DNSHostInfo
             Try
                 mstrAddress = value
             Catch ex As Exception
-                If GS.Level >= 1 Then
+                If GS.Level >= TraceLevel.Error Then
                     Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
                 End If
             End Try
@@ -155,7 +155,7 @@ Public Class DNSHostInfo
             Try
                 Output = mtxtRes
             Catch ex As Exception
-                If GS.Level >= 1 Then
+                If GS.Level >= TraceLevel.Error Then
                     Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
                 End If
             End Try
@@ -164,7 +164,7 @@ Public Class DNSHostInfo
             Try
                 mtxtRes = value
             Catch ex As Exception
-                If GS.Level >= 1 Then
+                If GS.Level >= TraceLevel.Error Then
                     Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
                 End If
             End Try
@@ -197,28 +197,28 @@ Public Class DNSHostInfo
                     Result.Write(ips(i).ToString())
                 Next
             Catch ex As SocketException
-                If GS.Level >= 1 Then
+                If GS.Level >= TraceLevel.Error Then
                     Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
                 End If
                 Result.Write("Lookup Error:")
                 Result.Write("   Source : " + ex.Source)
                 Result.Write("   Message : " + ex.Message)
             Catch ex As ArgumentNullException
-                If GS.Level >= 1 Then
+                If GS.Level >= TraceLevel.Error Then
                     Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
                 End If
                 Result.Write("Lookup Error:")
                 Result.Write("   Source : " + ex.Source)
                 Result.Write("   Message : " + ex.Message)
             Catch ex As NullReferenceException
-                If GS.Level >= 1 Then
+                If GS.Level >= TraceLevel.Error Then
                     Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
                 End If
                 Result.Write("Lookup Error:")
                 Result.Write("   Source : " + ex.Source)
                 Result.Write("   Message : " + ex.Message)
             Catch ex As Exception
-                If GS.Level >= 1 Then
+                If GS.Level >= TraceLevel.Error Then
                     Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
                 End If
                 Result.Write("Lookup Error:")
@@ -226,7 +226,7 @@ Public Class DNSHostInfo
                 Result.Write("   Message : " + ex.Message)
             End Try
         Catch ex As Exception
-            If GS.Level >= 1 Then
+            If GS.Level >= TraceLevel.Error Then
                 Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
             End If
         End Try
@@ -248,7 +248,7 @@ Public Class DNSIPInfo
             Try
                 Address = mstrAddress
             Catch ex As Exception
-                If GS.Level >= 1 Then
+                If GS.Level >= TraceLevel.Error Then
                     Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
                 End If
             End Try
@@ -257,7 +257,7 @@ Public Class DNSIPInfo
             Try
                 mstrAddress = value
             Catch ex As Exception
-                If GS.Level >= 1 Then
+                If GS.Level >= TraceLevel.Error Then
                     Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
                 End If
             End Try
@@ -268,7 +268,7 @@ Public Class DNSIPInfo
             Try
                 Output = mtxtRes
             Catch ex As Exception
-                If GS.Level >= 1 Then
+                If GS.Level >= TraceLevel.Error Then
                     Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
                 End If
             End Try
@@ -277,7 +277,7 @@ Public Class DNSIPInfo
             Try
                 mtxtRes = value
             Catch ex As Exception
-                If GS.Level >= 1 Then
+                If GS.Level >= TraceLevel.Error Then
                     Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
                 End If
             End Try
@@ -316,28 +316,28 @@ Public Class DNSIPInfo
                     Result.Write(ips(i).ToString())
                 Next
             Catch ex As SocketException
-                If GS.Level >= 1 Then
+                If GS.Level >= TraceLevel.Error Then
                     Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
                 End If
                 Result.Write("Lookup Error:")
                 Result.Write("   Source : " + ex.Source)
                 Result.Write("   Message : " + ex.Message)
             Catch ex As ArgumentNullException
-                If GS.Level >= 1 Then
+                If GS.Level >= TraceLevel.Error Then
                     Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
                 End If
                 Result.Write("Lookup Error:")
                 Result.Write("   Source : " + ex.Source)
                 Result.Write("   Message : " + ex.Message)
             Catch ex As NullReferenceException
-                If GS.Level >= 1 Then
+                If GS.Level >= TraceLevel.Error Then
                     Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
                 End If
                 Result.Write("Lookup Error:")
                 Result.Write("   Source : " + ex.Source)
                 Result.Write("   Message : " + ex.Message)
             Catch ex As Exception
-                If GS.Level >= 1 Then
+                If GS.Level >= TraceLevel.Error Then
                     Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
                 End If
                 Result.Write("Lookup Error:")
@@ -345,7 +345,7 @@ Public Class DNSIPInfo
                 Result.Write("   Message : " + ex.Message)
             End Try
         Catch ex As Exception
-            If GS.Level >= 1 Then
+            If GS.Level >= TraceLevel.Error Then
                 Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
             End If
         End Try

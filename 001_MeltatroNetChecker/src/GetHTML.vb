@@ -17,7 +17,7 @@ Public Class GetHTML
             Try
                 Return mstrAddress
             Catch ex As Exception
-                If GS.Level >= 1 Then
+                If GS.Level >= TraceLevel.Error Then
                     Trace.WriteLine("Error: " & ex.Message & _
                     " Stack Trace: " & ex.StackTrace & _
                     " Source: " & ex.Source)
@@ -29,7 +29,7 @@ Public Class GetHTML
             Try
                 mstrAddress = Value
             Catch ex As Exception
-                If GS.Level >= 1 Then
+                If GS.Level >= TraceLevel.Error Then
                     Trace.WriteLine("Error: " & ex.Message & _
                     " Stack Trace: " & ex.StackTrace & _
                     " Source: " & ex.Source)
@@ -43,7 +43,7 @@ Public Class GetHTML
             Try
                 Return mtxtRes
             Catch ex As Exception
-                If GS.Level >= 1 Then
+                If GS.Level >= TraceLevel.Error Then
                     Trace.WriteLine("Error: " & ex.Message & _
                     " Stack Trace: " & ex.StackTrace & _
                     " Source: " & ex.Source)
@@ -55,7 +55,7 @@ Public Class GetHTML
             Try
                 mtxtRes = Value
             Catch ex As Exception
-                If GS.Level >= 1 Then
+                If GS.Level >= TraceLevel.Error Then
                     Trace.WriteLine("Error: " & ex.Message & _
                     " Stack Trace: " & ex.StackTrace & _
                     " Source: " & ex.Source)
@@ -95,7 +95,7 @@ Public Class GetHTML
                 Result.Write(System.Text.Encoding.ASCII.GetString(pageContent).Replace(vbCr, "").Replace(vbLf, vbCrLf))
 
             Catch ex As ArgumentNullException
-                If GS.Level >= 1 Then
+                If GS.Level >= TraceLevel.Error Then
                     Trace.WriteLine("Error: " & ex.Message & _
                     " Stack Trace: " & ex.StackTrace & _
                     " Source: " & ex.Source)
@@ -104,7 +104,7 @@ Public Class GetHTML
                 Result.Write("   Source : " & ex.Source)
                 Result.Write("   Message : " & ex.Message)
             Catch ex As NullReferenceException
-                If GS.Level >= 1 Then
+                If GS.Level >= TraceLevel.Error Then
                     Trace.WriteLine("Error: " & ex.Message & _
                     " Stack Trace: " & ex.StackTrace & _
                     " Source: " & ex.Source)
@@ -113,7 +113,7 @@ Public Class GetHTML
                 Result.Write("   Source : " & ex.Source)
                 Result.Write("   Message : " & ex.Message)
             Catch ex As Exception
-                If GS.Level >= 1 Then
+                If GS.Level >= TraceLevel.Error Then
                     Trace.WriteLine("Error: " & ex.Message & _
                     " Stack Trace: " & ex.StackTrace & _
                     " Source: " & ex.Source)
@@ -129,7 +129,7 @@ Public Class GetHTML
         Catch ex As Exception
             ' Errors raised while the inner handlers report an error end up here and reach only
             ' the trace log.
-            If GS.Level >= 1 Then
+            If GS.Level >= TraceLevel.Error Then
                 Trace.WriteLine("Error: " & ex.Message & _
                 " Stack Trace: " & ex.StackTrace & _
                 " Source: " & ex.Source)

@@ -19,7 +19,7 @@ Public Class PingI
             Try
                 Return mstrAddress
             Catch ex As Exception
-                If GS.Level >= 1 Then
+                If GS.Level >= TraceLevel.Error Then
                     Trace.WriteLine("Error: " & ex.Message & _
                     " Stack Trace: " & ex.StackTrace & _
                     " Source: " & ex.Source)
@@ -31,7 +31,7 @@ Public Class PingI
             Try
                 mstrAddress = Value
             Catch ex As Exception
-                If GS.Level >= 1 Then
+                If GS.Level >= TraceLevel.Error Then
                     Trace.WriteLine("Error: " & ex.Message & _
                     " Stack Trace: " & ex.StackTrace & _
                     " Source: " & ex.Source)
@@ -45,7 +45,7 @@ Public Class PingI
             Try
                 Return mtxtRes
             Catch ex As Exception
-                If GS.Level >= 1 Then
+                If GS.Level >= TraceLevel.Error Then
                     Trace.WriteLine("Error: " & ex.Message & _
                     " Stack Trace: " & ex.StackTrace & _
                     " Source: " & ex.Source)
@@ -57,7 +57,7 @@ Public Class PingI
             Try
                 mtxtRes = Value
             Catch ex As Exception
-                If GS.Level >= 1 Then
+                If GS.Level >= TraceLevel.Error Then
                     Trace.WriteLine("Error: " & ex.Message & _
                     " Stack Trace: " & ex.StackTrace & _
                     " Source: " & ex.Source)
@@ -71,7 +71,7 @@ Public Class PingI
             Try
                 Return mNumPackets
             Catch ex As Exception
-                If GS.Level >= 1 Then
+                If GS.Level >= TraceLevel.Error Then
                     Trace.WriteLine("Error: " & ex.Message & _
                     " Stack Trace: " & ex.StackTrace & _
                     " Source: " & ex.Source)
@@ -83,7 +83,7 @@ Public Class PingI
             Try
                 mNumPackets = Value
             Catch ex As Exception
-                If GS.Level >= 1 Then
+                If GS.Level >= TraceLevel.Error Then
                     Trace.WriteLine("Error: " & ex.Message & _
                     " Stack Trace: " & ex.StackTrace & _
                     " Source: " & ex.Source)
@@ -143,7 +143,7 @@ Public Class PingI
             ' Replies of 10, 11 and 12 ms give 33 \ 3 = 11. With no reply it prints 0.
             Result.Write("    Minimum = " & maxTime.ToString & "ms, Maximum = " & minTime.ToString & "ms, Average = " & If(i > numLost, sumTimes \ (i - numLost), 0).ToString & "ms")
         Catch ex As Exception
-            If GS.Level >= 1 Then
+            If GS.Level >= TraceLevel.Error Then
                 Trace.WriteLine("Error: " & ex.Message & _
                 " Stack Trace: " & ex.StackTrace & _
                 " Source: " & ex.Source)

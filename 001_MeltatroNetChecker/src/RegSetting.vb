@@ -14,7 +14,7 @@ Public Class RegSetting
             End If
             GetSetting = strValue
         Catch ex As Exception
-            If GS.Level >= 1 Then
+            If GS.Level >= TraceLevel.Error Then
                 Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
             End If
         End Try
@@ -31,7 +31,7 @@ Public Class RegSetting
                 Key.Close()
             End If
         Catch ex As Exception
-            If GS.Level >= 1 Then
+            If GS.Level >= TraceLevel.Error Then
                 Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
             End If
         End Try

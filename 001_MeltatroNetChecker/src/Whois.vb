@@ -19,7 +19,7 @@ Public Class Whois
             Try
                 Return mstrAddress
             Catch ex As Exception
-                If GS.Level >= 1 Then
+                If GS.Level >= TraceLevel.Error Then
                     Trace.WriteLine("Error: " & ex.Message & _
                     " Stack Trace: " & ex.StackTrace & _
                     " Source: " & ex.Source)
@@ -31,7 +31,7 @@ Public Class Whois
             Try
                 mstrAddress = Value
             Catch ex As Exception
-                If GS.Level >= 1 Then
+                If GS.Level >= TraceLevel.Error Then
                     Trace.WriteLine("Error: " & ex.Message & _
                     " Stack Trace: " & ex.StackTrace & _
                     " Source: " & ex.Source)
@@ -45,7 +45,7 @@ Public Class Whois
             Try
                 Return mtxtRes
             Catch ex As Exception
-                If GS.Level >= 1 Then
+                If GS.Level >= TraceLevel.Error Then
                     Trace.WriteLine("Error: " & ex.Message & _
                     " Stack Trace: " & ex.StackTrace & _
                     " Source: " & ex.Source)
@@ -57,7 +57,7 @@ Public Class Whois
             Try
                 mtxtRes = Value
             Catch ex As Exception
-                If GS.Level >= 1 Then
+                If GS.Level >= TraceLevel.Error Then
                     Trace.WriteLine("Error: " & ex.Message & _
                     " Stack Trace: " & ex.StackTrace & _
                     " Source: " & ex.Source)
@@ -71,7 +71,7 @@ Public Class Whois
             Try
                 Return mstrServer
             Catch ex As Exception
-                If GS.Level >= 1 Then
+                If GS.Level >= TraceLevel.Error Then
                     Trace.WriteLine("Error: " & ex.Message & _
                     " Stack Trace: " & ex.StackTrace & _
                     " Source: " & ex.Source)
@@ -83,7 +83,7 @@ Public Class Whois
             Try
                 mstrServer = Value
             Catch ex As Exception
-                If GS.Level >= 1 Then
+                If GS.Level >= TraceLevel.Error Then
                     Trace.WriteLine("Error: " & ex.Message & _
                     " Stack Trace: " & ex.StackTrace & _
                     " Source: " & ex.Source)
@@ -129,7 +129,7 @@ Public Class Whois
                 sock.Shutdown(SocketShutdown.Both)
 
             Catch ex As SocketException
-                If GS.Level >= 1 Then
+                If GS.Level >= TraceLevel.Error Then
                     Trace.WriteLine("Error: " & ex.Message & _
                     " Stack Trace: " & ex.StackTrace & _
                     " Source: " & ex.Source)
@@ -138,7 +138,7 @@ Public Class Whois
                 Result.Write("   Source : " & ex.Source)
                 Result.Write("   Message : " & ex.Message)
             Catch ex As ArgumentNullException
-                If GS.Level >= 1 Then
+                If GS.Level >= TraceLevel.Error Then
                     Trace.WriteLine("Error: " & ex.Message & _
                     " Stack Trace: " & ex.StackTrace & _
                     " Source: " & ex.Source)
@@ -147,7 +147,7 @@ Public Class Whois
                 Result.Write("   Source : " & ex.Source)
                 Result.Write("   Message : " & ex.Message)
             Catch ex As NullReferenceException
-                If GS.Level >= 1 Then
+                If GS.Level >= TraceLevel.Error Then
                     Trace.WriteLine("Error: " & ex.Message & _
                     " Stack Trace: " & ex.StackTrace & _
                     " Source: " & ex.Source)
@@ -156,7 +156,7 @@ Public Class Whois
                 Result.Write("   Source : " & ex.Source)
                 Result.Write("   Message : " & ex.Message)
             Catch ex As Exception
-                If GS.Level >= 1 Then
+                If GS.Level >= TraceLevel.Error Then
                     Trace.WriteLine("Error: " & ex.Message & _
                     " Stack Trace: " & ex.StackTrace & _
                     " Source: " & ex.Source)
@@ -175,7 +175,7 @@ Public Class Whois
         Catch ex As Exception
             ' Errors raised while the inner handlers report an error end up here and reach only
             ' the trace log.
-            If GS.Level >= 1 Then
+            If GS.Level >= TraceLevel.Error Then
                 Trace.WriteLine("Error: " & ex.Message & _
                 " Stack Trace: " & ex.StackTrace & _
                 " Source: " & ex.Source)

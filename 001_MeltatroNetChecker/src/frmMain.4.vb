@@ -22,7 +22,7 @@ Partial Public Class frmMain
             Me.txtDNSResults.Text = ""
 
             If rdoDNSDomain2IP.Checked = True Then
-                If GS.Level >= 4 Then Trace.WriteLine("Domain 2 IP Lookup(Address: " & Me.txtDNSAddress.Text & ")")
+                If GS.Level >= TraceLevel.Verbose Then Trace.WriteLine("Domain 2 IP Lookup(Address: " & Me.txtDNSAddress.Text & ")")
                 Dim DNSInstance As New Domain2IP
                 DNSInstance.Address = Me.txtDNSAddress.Text
                 DNSInstance.Output = Me.txtDNSResults
@@ -44,7 +44,7 @@ Partial Public Class frmMain
             End If
 
             If rdoDNSHostInfo.Checked = True Then
-                If GS.Level >= 4 Then Trace.WriteLine("DNS Host Info Lookup(Address: " & Me.txtDNSAddress.Text & ")")
+                If GS.Level >= TraceLevel.Verbose Then Trace.WriteLine("DNS Host Info Lookup(Address: " & Me.txtDNSAddress.Text & ")")
                 Dim DNSInstance As New DNSHostInfo
                 DNSInstance.Address = Me.txtDNSAddress.Text
                 DNSInstance.Output = Me.txtDNSResults
@@ -58,7 +58,7 @@ Partial Public Class frmMain
             End If
 
             If rdoDNSIPInfo.Checked = True Then
-                If GS.Level >= 4 Then Trace.WriteLine("DNS IP Info Lookup(Address: " & Me.txtDNSAddress.Text & ")")
+                If GS.Level >= TraceLevel.Verbose Then Trace.WriteLine("DNS IP Info Lookup(Address: " & Me.txtDNSAddress.Text & ")")
                 Dim DNSInstance As New DNSIPInfo
                 DNSInstance.Address = Me.txtDNSAddress.Text
                 DNSInstance.Output = Me.txtDNSResults
@@ -72,7 +72,7 @@ Partial Public Class frmMain
             End If
 
             If rdoDNSIPMX.Checked = True Then
-                If GS.Level >= 4 Then Trace.WriteLine("MX Info Lookup(Address: " & Me.txtDNSAddress.Text & ")")
+                If GS.Level >= TraceLevel.Verbose Then Trace.WriteLine("MX Info Lookup(Address: " & Me.txtDNSAddress.Text & ")")
                 Dim DNSInstance As New MXLookup
                 DNSInstance.Address = Me.txtDNSAddress.Text
                 DNSInstance.Output = Me.txtDNSResults
@@ -89,7 +89,7 @@ Partial Public Class frmMain
             Busy(False)
 
         Catch ex As Exception
-            If GS.Level >= 1 Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
+            If GS.Level >= TraceLevel.Error Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
         End Try
     End Sub
 
@@ -106,7 +106,7 @@ Partial Public Class frmMain
             'Begin Operation'
             Busy(True)
 
-            If GS.Level >= 4 Then Trace.WriteLine("Whois Lookup (Server: " & Me.cboWhoisServer.Text & " Target:" & Me.txtWhoisAddress.Text & ")")
+            If GS.Level >= TraceLevel.Verbose Then Trace.WriteLine("Whois Lookup (Server: " & Me.cboWhoisServer.Text & " Target:" & Me.txtWhoisAddress.Text & ")")
             Me.txtWhoisResults.Text = ""
             Dim WhoisInstance As New Whois
             WhoisInstance.Address = Me.txtWhoisAddress.Text
@@ -124,7 +124,7 @@ Partial Public Class frmMain
             Busy(False)
 
         Catch ex As Exception
-            If GS.Level >= 1 Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
+            If GS.Level >= TraceLevel.Error Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
         End Try
     End Sub
 
@@ -137,7 +137,7 @@ Partial Public Class frmMain
 
             'Begin Operation'
             Busy(True)
-            If GS.Level >= 4 Then Trace.WriteLine("View HTML (Address: " & Me.txtHTMLAddress.Text & ")")
+            If GS.Level >= TraceLevel.Verbose Then Trace.WriteLine("View HTML (Address: " & Me.txtHTMLAddress.Text & ")")
             Me.txtHTMLResults.Text = ""
             Dim HTMLInstance As New GetHTML
             HTMLInstance.Address = Me.txtHTMLAddress.Text
@@ -154,7 +154,7 @@ Partial Public Class frmMain
             Busy(False)
 
         Catch ex As Exception
-            If GS.Level >= 1 Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
+            If GS.Level >= TraceLevel.Error Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
         End Try
     End Sub
 
@@ -168,7 +168,7 @@ Partial Public Class frmMain
             'Begin Operation'
             Busy(True)
 
-            If GS.Level >= 4 Then Trace.WriteLine("Pinging (Address: " & Me.txtPingAddress.Text & ")")
+            If GS.Level >= TraceLevel.Verbose Then Trace.WriteLine("Pinging (Address: " & Me.txtPingAddress.Text & ")")
             Me.txtPingResults.Text = ""
 
             Dim PingInstance As New PingI
@@ -188,7 +188,7 @@ Partial Public Class frmMain
             Busy(False)
 
         Catch ex As Exception
-            If GS.Level >= 1 Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
+            If GS.Level >= TraceLevel.Error Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
         End Try
     End Sub
 
@@ -198,7 +198,7 @@ Partial Public Class frmMain
             ' and leaves PM as it was.
             PM = New Meltatro.Network.PacketMonitor.PacketMonitor(IPAddress.Parse(Me.cboPacketIPs.Text))
         Catch ex As Exception
-            If GS.Level >= 1 Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
+            If GS.Level >= TraceLevel.Error Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
         End Try
     End Sub
 
@@ -219,13 +219,13 @@ Partial Public Class frmMain
             ' Scrolls to the newest row only while auto-scroll is on.
             If Me.chkPacketAutoScroll.Checked = True Then Me.lsvPacketLog.EnsureVisible(Me.lsvPacketLog.Items.Count - 1)
         Catch ex As Exception
-            If GS.Level >= 1 Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
+            If GS.Level >= TraceLevel.Error Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
         End Try
     End Sub
 
     Private Sub lsvPacketLog_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles lsvPacketLog.DoubleClick
         Try
-            If GS.Level >= 4 Then Trace.WriteLine("Loading packet detail view")
+            If GS.Level >= TraceLevel.Verbose Then Trace.WriteLine("Loading packet detail view")
             ' A double-click with no selected row does nothing.
             If Me.lsvPacketLog.SelectedItems.Count > 0 Then
                 ' Turning off auto-scroll keeps new packets from scrolling the chosen row out of
@@ -237,13 +237,13 @@ Partial Public Class frmMain
                 PNF.Show()
             End If
         Catch ex As Exception
-            If GS.Level >= 1 Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
+            If GS.Level >= TraceLevel.Error Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
         End Try
     End Sub
 
     Private Sub cmdPacketStart_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPacketStart.Click
         Try
-            If GS.Level >= 4 Then Trace.WriteLine("Starting IPM")
+            If GS.Level >= TraceLevel.Verbose Then Trace.WriteLine("Starting IPM")
             ' PM only exists after an interface has been picked in cboPacketIPs.
             If Not PM Is Nothing Then
                 PM.Start()
@@ -257,13 +257,13 @@ Partial Public Class frmMain
                 MessageBox.Show("Please select an interface to monitor.")
             End If
         Catch ex As Exception
-            If GS.Level >= 1 Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
+            If GS.Level >= TraceLevel.Error Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
         End Try
     End Sub
 
     Private Sub cmdPacketStop_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPacketStop.Click
         Try
-            If GS.Level >= 4 Then Trace.WriteLine("Stopping IPM")
+            If GS.Level >= TraceLevel.Verbose Then Trace.WriteLine("Stopping IPM")
             ' The controls are reset even when no monitor was created.
             If Not PM Is Nothing Then PM.Stop()
             Me.sbrpIPMStatus.Text = "IPM: Not Monitoring"
@@ -271,19 +271,19 @@ Partial Public Class frmMain
             Me.cmdPacketStart.Enabled = True
             Me.cmdPacketStop.Enabled = False
         Catch ex As Exception
-            If GS.Level >= 1 Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
+            If GS.Level >= TraceLevel.Error Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
         End Try
     End Sub
 
     Private Sub cmdPacketClear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPacketClear.Click
         Try
-            If GS.Level >= 4 Then Trace.WriteLine("Clearing IPM packet list")
+            If GS.Level >= TraceLevel.Verbose Then Trace.WriteLine("Clearing IPM packet list")
             mPackets.Clear()
             ' TrimToSize gives back the capacity a long capture built up, not just the items.
             mPackets.TrimToSize()
             Me.lsvPacketLog.Items.Clear()
         Catch ex As Exception
-            If GS.Level >= 1 Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
+            If GS.Level >= TraceLevel.Error Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
         End Try
     End Sub
 
@@ -293,7 +293,7 @@ Partial Public Class frmMain
             ' arriving.
             Me.chkPacketAutoScroll.Checked = False
         Catch ex As Exception
-            If GS.Level >= 1 Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
+            If GS.Level >= TraceLevel.Error Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
         End Try
     End Sub
 
@@ -301,7 +301,7 @@ Partial Public Class frmMain
         Try
             Me.lblAboutVersion.Text = "Version " & Application.ProductVersion
 
-            If GS.Level >= 4 Then Trace.WriteLine("Loading local IPs")
+            If GS.Level >= TraceLevel.Verbose Then Trace.WriteLine("Loading local IPs")
             'Social: Load Ethernet Adapters'
             Dim NetHostEntry As IPHostEntry = Dns.Resolve(Dns.GetHostName())
             Dim NetAddresses As IPAddress() = NetHostEntry.AddressList
@@ -311,7 +311,7 @@ Partial Public Class frmMain
             Next x
             'Social: Make Title Blank'
             If RS.GetSetting("NoAbtAmin") <> 1 Then Me.lblAboutTitle.Text = ""
-            If GS.Level >= 1 Then Trace.WriteLine("IPM Disabled.")
+            If GS.Level >= TraceLevel.Error Then Trace.WriteLine("IPM Disabled.")
             ' The packet tab is moved onto the hidden tab control and its status panel is shrunk
             ' to zero width, so the monitor UI is hidden at startup.
             Me.tabpPacket.Parent = Me.tabHidden
@@ -324,7 +324,7 @@ Partial Public Class frmMain
             ' MX lookups are only offered on the NT family with a major version of 5 or higher. On
             ' any other platform the option is disabled.
             If System.Environment.OSVersion.Platform <> PlatformID.Win32NT Or System.Environment.OSVersion.Version.Major < 5 Then
-                If GS.Level >= 1 Then Trace.WriteLine("DnsQuery Disabled Due to OS")
+                If GS.Level >= TraceLevel.Error Then Trace.WriteLine("DnsQuery Disabled Due to OS")
                 Me.rdoDNSIPMX.Enabled = False
             End If
             ' CInt throws on a setting that is not numeric. The Catch then skips the rest of Load,
@@ -336,11 +336,11 @@ Partial Public Class frmMain
             If Dir(AppPath() & "NetChecker Help.chm") <> "" Then
                 hlpHelpProvider.HelpNamespace = AppPath() & "NetChecker Help.chm"
             Else
-                If GS.Level >= 1 Then Trace.WriteLine("Help file not found.")
+                If GS.Level >= TraceLevel.Error Then Trace.WriteLine("Help file not found.")
             End If
-            If GS.Level >= 4 Then Trace.WriteLine("Main Form Loaded")
+            If GS.Level >= TraceLevel.Verbose Then Trace.WriteLine("Main Form Loaded")
         Catch ex As Exception
-            If GS.Level >= 1 Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
+            If GS.Level >= TraceLevel.Error Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
         End Try
     End Sub
 
@@ -349,37 +349,37 @@ Partial Public Class frmMain
             ' Minimizing hides the form entirely. The tray icon double-click brings it back.
             If Me.WindowState = FormWindowState.Minimized Then Me.Hide()
         Catch ex As Exception
-            If GS.Level >= 1 Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
+            If GS.Level >= TraceLevel.Error Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
         End Try
     End Sub
 
     Private Sub lblAboutSupportForum_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lblAboutSupportForum.LinkClicked
         Try
-            If GS.Level >= 4 Then Trace.WriteLine("Start(http://forums.vendor-site.example/index.php?showforum=14)")
+            If GS.Level >= TraceLevel.Verbose Then Trace.WriteLine("Start(http://forums.vendor-site.example/index.php?showforum=14)")
             Process.Start("http://forums.vendor-site.example/index.php?showforum=14")
         Catch ex As Exception
-            If GS.Level >= 1 Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
+            If GS.Level >= TraceLevel.Error Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
         End Try
     End Sub
 
     Private Sub cmdExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdExit.Click
         Try
-            If GS.Level >= 4 Then Trace.WriteLine("Issuing Exit() Via Exit Button")
+            If GS.Level >= TraceLevel.Verbose Then Trace.WriteLine("Issuing Exit() Via Exit Button")
             ' The tray icon is hidden before exiting so it does not stay in the notification area
             ' after the process ends.
             Me.nfiMain.Visible = False
             Application.Exit()
         Catch ex As Exception
-            If GS.Level >= 1 Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
+            If GS.Level >= TraceLevel.Error Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
         End Try
     End Sub
 
     Private Sub lblAboutvWeb_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lblAboutvWeb.LinkClicked
         Try
-            If GS.Level >= 4 Then Trace.WriteLine("Start(http://www.vendor-site.example)")
+            If GS.Level >= TraceLevel.Verbose Then Trace.WriteLine("Start(http://www.vendor-site.example)")
             Process.Start("http://www.vendor-site.example")
         Catch ex As Exception
-            If GS.Level >= 1 Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
+            If GS.Level >= TraceLevel.Error Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
         End Try
     End Sub
 
@@ -391,7 +391,7 @@ Partial Public Class frmMain
             ' user's locale is. For example, 15:07:09 shows as "3:07:09 PM".
             Me.sbrpTime.Text = MyNow.ToString("h:mm:ss tt", DateTimeFormatInfo.InvariantInfo)
         Catch ex As Exception
-            If GS.Level >= 1 Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
+            If GS.Level >= TraceLevel.Error Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
         End Try
     End Sub
 
@@ -402,23 +402,23 @@ Partial Public Class frmMain
             Me.Show()
             WindowState = FormWindowState.Normal
         Catch ex As Exception
-            If GS.Level >= 1 Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
+            If GS.Level >= TraceLevel.Error Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
         End Try
     End Sub
 
     Private Sub lblAboutSupportSite_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lblAboutSupportSite.LinkClicked
         Try
-            If GS.Level >= 4 Then Trace.WriteLine("Start(http://www.vendor-site.example/netchecker/)")
+            If GS.Level >= TraceLevel.Verbose Then Trace.WriteLine("Start(http://www.vendor-site.example/netchecker/)")
             Process.Start("http://www.vendor-site.example/netchecker/")
         Catch ex As Exception
-            If GS.Level >= 1 Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
+            If GS.Level >= TraceLevel.Error Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
         End Try
     End Sub
 
     Private Sub frmMain_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyUp
         Try
             If e.KeyValue = Keys.F9 Then
-                If GS.Level >= 4 Then Trace.WriteLine("GC.Collect via user command")
+                If GS.Level >= TraceLevel.Verbose Then Trace.WriteLine("GC.Collect via user command")
                 ' F9 forces a full garbage collection on request.
                 GC.Collect()
             End If
@@ -428,11 +428,11 @@ Partial Public Class frmMain
                 If Dir(AppPath() & "NetChecker Help.chm") <> "" Then
                     Help.ShowHelp(Me, AppPath() & "NetChecker Help.chm")
                 Else
-                    If GS.Level >= 1 Then Trace.WriteLine("Help file not found.")
+                    If GS.Level >= TraceLevel.Error Then Trace.WriteLine("Help file not found.")
                 End If
             End If
         Catch ex As Exception
-            If GS.Level >= 1 Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
+            If GS.Level >= TraceLevel.Error Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
         End Try
     End Sub
 
@@ -456,7 +456,7 @@ Partial Public Class frmMain
                 Me.txtPingAddress.Focus()
             End If
         Catch ex As Exception
-            If GS.Level >= 1 Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
+            If GS.Level >= TraceLevel.Error Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
         End Try
     End Sub
 
@@ -471,7 +471,7 @@ Partial Public Class frmMain
             txtOtherHTMLEncode.Enabled = True
             cmdOtherHTMLEncode.Enabled = True
         Catch ex As Exception
-            If GS.Level >= 1 Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
+            If GS.Level >= TraceLevel.Error Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
         End Try
 
     End Sub
