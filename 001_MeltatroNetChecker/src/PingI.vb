@@ -120,7 +120,7 @@ Public Class PingI
                     numLost = numLost + 1
                     ' Socket error 10060 is shown as a timeout, and any other failure prints its
                     ' description. Both count as lost.
-                    If P.SocketErrNumber = 10060 Then
+                    If P.SocketErrNumber = System.Net.Sockets.SocketError.TimedOut Then
                         Result.Write("Request timed out.")
                     Else
                         Result.Write("An Error occured: " & P.ErrDescription)
