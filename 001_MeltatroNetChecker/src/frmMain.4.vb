@@ -1,5 +1,5 @@
 Imports System.Threading
-Imports Meltatro.Network.IPM
+Imports Meltatro.Network.PacketMonitor
 Imports System.Net
 Imports System.Net.Sockets
 Imports System.Globalization

@@ -5,7 +5,7 @@ Imports System.Text
 Imports System.Reflection
 Imports System.Net
 Imports Meltatro.Network.DNS
-Imports Meltatro.Network.IPM
+Imports Meltatro.Network.PacketMonitor
 
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form

@@ -10,7 +10,7 @@ Imports Microsoft.VisualBasic
 
 Imports System.Net.Sockets
 Imports Meltatro.Network.DNS
-Imports Meltatro.Network.IPM
+Imports Meltatro.Network.PacketMonitor
 
 ''' <summary>
 ''' This form handles the entire application.
