@@ -1,5 +1,4 @@
 Imports System.Drawing.Image
-Imports Microsoft.VisualBasic.Compatibility
 Imports System.Math
 Imports System.Net
 Imports System.Net.Sockets
