@@ -93,9 +93,9 @@ Public Class PingI
 
     Public Sub LookUp()
         Try
-            Dim pingTime, minTime, numLost, maxTime, sumTimes As Integer
+            Dim pingTime, maxTime, numLost, minTime, sumTimes As Integer
             ' Starts at Int32.MaxValue so that the first reply time is smaller and replaces it.
-            maxTime = Int32.MaxValue
+            minTime = Int32.MaxValue
             Dim P As New cPing
             ' Result is kept across calls, so the box is reassigned on every run and a changed
             ' Output takes effect.
@@ -109,11 +109,11 @@ Public Class PingI
                     pingTime = P.PingTime
                     Result.Write("Reply from " & P.SourceIP & ": bytes=" & P.PacketLength & ": time=" & pingTime.ToString & "ms TTL=" & P.TTL)
                     sumTimes = sumTimes + pingTime
-                    If pingTime > minTime Then
-                        minTime = pingTime
-                    End If
-                    If pingTime < maxTime Then
+                    If pingTime > maxTime Then
                         maxTime = pingTime
+                    End If
+                    If pingTime < minTime Then
+                        minTime = pingTime
                     End If
                 Else
                     numLost = numLost + 1
@@ -131,7 +131,7 @@ Public Class PingI
             ' NumPackets 0 or less the loop body never runs and the count is 0.
             i = i - 1
             ' No reply arrived, so the start value is still in place and 0 is printed instead.
-            If maxTime = Int32.MaxValue Then maxTime = 0
+            If minTime = Int32.MaxValue Then minTime = 0
             Result.Write("")
             Result.Write("Ping statistics for: " & mstrAddress & ":")
             ' Loss uses floating division, so 1 lost of 4 prints 25% loss. With 0 sent it prints
@@ -140,7 +140,7 @@ Public Class PingI
             Result.Write("Approximate round trip times in milli-seconds:")
             ' Average uses integer division over the replies received and drops the remainder.
             ' Replies of 10, 11 and 12 ms give 33 \ 3 = 11. With no reply it prints 0.
-            Result.Write("    Minimum = " & maxTime.ToString & "ms, Maximum = " & minTime.ToString & "ms, Average = " & If(i > numLost, sumTimes \ (i - numLost), 0).ToString & "ms")
+            Result.Write("    Minimum = " & minTime.ToString & "ms, Maximum = " & maxTime.ToString & "ms, Average = " & If(i > numLost, sumTimes \ (i - numLost), 0).ToString & "ms")
         Catch ex As Exception
             If GS.Level >= TraceLevel.Error Then
                 Trace.WriteLine("Error: " & ex.Message & _
