@@ -74,7 +74,7 @@ Partial Public Class frmMain
         Me.txtOtherLGURL = New System.Windows.Forms.TextBox
         Me.txtOtherLGLinkText = New System.Windows.Forms.TextBox
         Me.tabpBmG = New System.Windows.Forms.TabPage
-        Me.Label4 = New System.Windows.Forms.Label
+        Me.lblOtherBmGAbout = New System.Windows.Forms.Label
         Me.lblOtherBmGDesc = New System.Windows.Forms.Label
         Me.lblOtherBmGText = New System.Windows.Forms.Label
         Me.lblOtherBmGURL = New System.Windows.Forms.Label
@@ -688,7 +688,7 @@ Partial Public Class frmMain
         '
         'tabpBmG
         '
-        Me.tabpBmG.Controls.Add(Me.Label4)
+        Me.tabpBmG.Controls.Add(Me.lblOtherBmGAbout)
         Me.tabpBmG.Controls.Add(Me.lblOtherBmGDesc)
         Me.tabpBmG.Controls.Add(Me.lblOtherBmGText)
         Me.tabpBmG.Controls.Add(Me.lblOtherBmGURL)
@@ -703,13 +703,13 @@ Partial Public Class frmMain
         Me.tabpBmG.TabIndex = 2
         Me.tabpBmG.Text = "Bookmark Generator"
         '
-        'Label4
+        'lblOtherBmGAbout
         '
-        Me.Label4.Location = New System.Drawing.Point(8, 8)
-        Me.Label4.Name = "Label4"
-        Me.Label4.Size = New System.Drawing.Size(424, 32)
-        Me.Label4.TabIndex = 14
-        Me.Label4.Text = "Let your visitor bookmark your site quickly and easily by clicking on a link and " & _
+        Me.lblOtherBmGAbout.Location = New System.Drawing.Point(8, 8)
+        Me.lblOtherBmGAbout.Name = "lblOtherBmGAbout"
+        Me.lblOtherBmGAbout.Size = New System.Drawing.Size(424, 32)
+        Me.lblOtherBmGAbout.TabIndex = 14
+        Me.lblOtherBmGAbout.Text = "Let your visitor bookmark your site quickly and easily by clicking on a link and " & _
             "adding it to the bookmarks in Internet Explorer."
         '
         'lblOtherBmGDesc

@@ -27,7 +27,7 @@ Partial Public Class frmMain
     ''' object to one of them moves its handlers to that object.
     ''' </summary>
     Friend WithEvents lblOtherLGLinkText As System.Windows.Forms.Label
-    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents lblOtherBmGAbout As System.Windows.Forms.Label
     ''' <summary>
     ''' The column headers belong to lsvPacketLog. Rows added to the log must supply their sub-items
     ''' in the column order set by the designer.
