@@ -69,20 +69,20 @@ Public Class GetHTML
             Result.ResTBox = mtxtRes
             Dim HeaderIndex As Integer
             Dim pageContent As Byte()
-            Dim httpResponseStream As WebClient
+            Dim client As WebClient
 
             Try
                 Dim targetAddress As String = mstrAddress
                 If Not targetAddress.StartsWith("http://") And Not targetAddress.StartsWith("https://") Then
                     targetAddress = "http://" & targetAddress
                 End If
-                httpResponseStream = New WebClient
+                client = New WebClient
                 ' DownloadData blocks until the whole body arrives. Connection failures and error
                 ' status codes throw and are reported by the general handler below.
-                pageContent = httpResponseStream.DownloadData(targetAddress)
+                pageContent = client.DownloadData(targetAddress)
                 ' ResponseHeaders is read after the download completes, when it holds the headers
                 ' of that response.
-                Dim Header As WebHeaderCollection = httpResponseStream.ResponseHeaders
+                Dim Header As WebHeaderCollection = client.ResponseHeaders
 
                 ' Each header is written as "Name: value", before the body, in collection order.
                 For HeaderIndex = 0 To Header.Count - 1
@@ -121,7 +121,7 @@ Public Class GetHTML
                 Result.Write("   Source : " & ex.Source)
                 Result.Write("   Message : " & ex.Message)
             Finally
-                If Not httpResponseStream Is Nothing Then httpResponseStream.Dispose()
+                If Not client Is Nothing Then client.Dispose()
             End Try
 
             Exit Sub
