@@ -9,7 +9,6 @@ Public Class GetHTML
 
     Private mstrAddress As String
     Private mtxtRes As TextBox
-    Dim Result As New clsResponce
 
     Public Property Address() As String
         Get

@@ -8,7 +8,6 @@ Imports Meltatro.Network.DNS
 Public Class MXLookup
     Private mstrAddress As String
     Private mtxtRes As TextBox
-    Dim Result As New clsResponce
 
     Public Property Address() As String
         Get
@@ -48,38 +47,38 @@ Public Class MXLookup
     ''' </summary>
     Public Sub LookUp()
         Try
-            Dim m_Result As New clsResponce
-            m_Result.ResTBox = mtxtRes
+            Dim Result As New clsResponce
+            Result.ResTBox = mtxtRes
             Try
-                m_Result.Write("MX Lookup:")
-                m_Result.Write("")
-                m_Result.Write("Server: " & mstrAddress)
-                m_Result.Write("")
+                Result.Write("MX Lookup:")
+                Result.Write("")
+                Result.Write("Server: " & mstrAddress)
+                Result.Write("")
                 Dim MXName As String = Global.Meltatro.Network.DNS.Lookup.MX(mstrAddress)
-                m_Result.Write("Mail Server: " & MXName)
+                Result.Write("Mail Server: " & MXName)
                 ' Only the first resolved address is used. An empty address list throws here and
                 ' is reported as a lookup error below.
                 Dim MXServerIP As IPHostEntry = Dns.Resolve(MXName)
                 Dim MXServerData() As IPAddress = MXServerIP.AddressList
-                m_Result.Write("Mail Server IP: " & MXServerData(0).ToString)
+                Result.Write("Mail Server IP: " & MXServerData(0).ToString)
                 Dim arrNams = Split(MXServerData(0).ToString, ".")
                 Dim reversed As String = arrNams(3) & "." & arrNams(2) & "." & arrNams(1) & "." & arrNams(0) & ".IN-ADDR.ARPA"
-                m_Result.Write("Mail Server IP: " & Global.Meltatro.Network.DNS.Lookup.Reverse(reversed))
+                Result.Write("Mail Server IP: " & Global.Meltatro.Network.DNS.Lookup.Reverse(reversed))
             Catch ex As ArgumentNullException
                 If GS.Level >= TraceLevel.Error Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
-                m_Result.Write("Lookup Error:")
-                m_Result.Write("   Source : " & ex.Source)
-                m_Result.Write("   Message : " & ex.Message)
+                Result.Write("Lookup Error:")
+                Result.Write("   Source : " & ex.Source)
+                Result.Write("   Message : " & ex.Message)
             Catch ex As NullReferenceException
                 If GS.Level >= TraceLevel.Error Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
-                m_Result.Write("Lookup Error:")
-                m_Result.Write("   Source : " & ex.Source)
-                m_Result.Write("   Message : " & ex.Message)
+                Result.Write("Lookup Error:")
+                Result.Write("   Source : " & ex.Source)
+                Result.Write("   Message : " & ex.Message)
             Catch ex As Exception
                 If GS.Level >= TraceLevel.Error Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
-                m_Result.Write("Lookup Error:")
-                m_Result.Write("   Source : " & ex.Source)
-                m_Result.Write("   Message : " & ex.Message)
+                Result.Write("Lookup Error:")
+                Result.Write("   Source : " & ex.Source)
+                Result.Write("   Message : " & ex.Message)
             End Try
         Catch ex As Exception
             If GS.Level >= TraceLevel.Error Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
