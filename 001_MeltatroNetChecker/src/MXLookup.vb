@@ -61,8 +61,8 @@ Public Class MXLookup
                 Dim MXServerIP As IPHostEntry = Dns.Resolve(MXName)
                 Dim MXServerData() As IPAddress = MXServerIP.AddressList
                 Result.Write("Mail Server IP: " & MXServerData(0).ToString)
-                Dim arrNams = Split(MXServerData(0).ToString, ".")
-                Dim reversed As String = arrNams(3) & "." & arrNams(2) & "." & arrNams(1) & "." & arrNams(0) & ".IN-ADDR.ARPA"
+                Dim arrOctets = Split(MXServerData(0).ToString, ".")
+                Dim reversed As String = arrOctets(3) & "." & arrOctets(2) & "." & arrOctets(1) & "." & arrOctets(0) & ".IN-ADDR.ARPA"
                 Result.Write("Mail Server IP: " & Global.Meltatro.Network.DNS.Lookup.Reverse(reversed))
             Catch ex As ArgumentNullException
                 If GS.Level >= TraceLevel.Error Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)

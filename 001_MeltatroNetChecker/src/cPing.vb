@@ -179,7 +179,7 @@ Public Class cPing
             Dim bPacket() As Byte
             Dim bRecv() As Byte
             Dim oAscii As Encoding
-            Dim lTemp As Int32
+            Dim lReceived As Int32
             Dim oICMPH As New ICMPHEADER
             Dim oIPH As New IPHEADER
             Dim os As System.Diagnostics.Process
@@ -246,8 +246,8 @@ Public Class cPing
                 time.Start()
                 ' A raw ICMP socket sees every ICMP message reaching the host; only this first one
                 ' is examined.
-                lTemp = oSocket.ReceiveFrom(bRecv, oEpRemote)
-                If lTemp < 0 Then
+                lReceived = oSocket.ReceiveFrom(bRecv, oEpRemote)
+                If lReceived < 0 Then
                     m_sErrDesc = "Socket Error"
                     oSocket.Close()
                     Return False

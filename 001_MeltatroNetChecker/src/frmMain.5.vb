@@ -50,7 +50,7 @@ Partial Public Class frmMain
 
     Private Sub cmdOtherIPConv_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOtherIPConv.Click
         Dim theIPAddress As IPAddress, newIP As Long
-        Dim theCleanLong As Byte()
+        Dim theAddressBytes As Byte()
         Dim theNewLong As UInt32
         Try
             Busy(True)
@@ -66,10 +66,10 @@ Partial Public Class frmMain
                 Else
                     'the user asked to convert a long to an ip address
                     theNewLong = UInt32.Parse(txtOtherIPConv.Text)
-                    theCleanLong = System.BitConverter.GetBytes(theNewLong)
+                    theAddressBytes = System.BitConverter.GetBytes(theNewLong)
                     ' Str puts a leading space before non-negative numbers, so each part is
                     ' trimmed.
-                    txtOtherIPConv.Text = Trim(Str(theCleanLong(3))) & "." & Trim(Str(theCleanLong(2))) & "." & Trim(Str(theCleanLong(1))) & "." & Trim(Str(theCleanLong(0)))
+                    txtOtherIPConv.Text = Trim(Str(theAddressBytes(3))) & "." & Trim(Str(theAddressBytes(2))) & "." & Trim(Str(theAddressBytes(1))) & "." & Trim(Str(theAddressBytes(0)))
                 End If
             Catch ex As Exception
                 If GS.Level > TraceLevel.Off Then

@@ -42,15 +42,15 @@ Module modMain
                 Trace.WriteLine("Using Meltatro.Network.DNS.dll v." & FileVersionInfo.GetVersionInfo(AppPath() & "Meltatro.Network.DNS.dll").ProductVersion)
                 Trace.WriteLine("Loaded Modules:")
                 Dim Modules() As System.Reflection.Module = System.Reflection.Assembly.GetExecutingAssembly().GetLoadedModules(True)
-                For Module1 As Integer = 0 To UBound(Modules)
-                    Trace.WriteLine(vbTab & Modules(Module1).ToString)
+                For ModuleIndex As Integer = 0 To UBound(Modules)
+                    Trace.WriteLine(vbTab & Modules(ModuleIndex).ToString)
                 Next
             End If
             If GS.Level >= TraceLevel.Verbose Then Trace.WriteLine("Loading Main Form")
-            Dim stf As New frmMain
+            Dim MainForm As New frmMain
             If GS.Level >= TraceLevel.Verbose Then Trace.WriteLine("Branching to Main Form")
             ' Blocks until the main form closes, so the closing line is logged at exit.
-            Application.Run(stf)
+            Application.Run(MainForm)
             If GS.Level >= TraceLevel.Error Then Trace.WriteLine("NetChecker v." & Application.ProductVersion & " Closing...")
         Catch ex As Exception
             If GS.Level >= TraceLevel.Error Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
