@@ -16,7 +16,7 @@ Public Class cPing
     Private Class ICMPHEADER
         Public Type As Byte 'type of message (8)
         Public Code As Byte 'code of message usually (0)
-        Public Ckecksum As Int16
+        Public Checksum As Int16
         Public Id As Int16
         Public Sequence As Int16
     End Class

@@ -109,13 +109,13 @@ Partial Public Class frmMain
             objGraphics.Dispose()
             objFont.Dispose()
             brsGradient.Dispose()
-            intCurrentGradientShift += intGradiantStep
+            intCurrentGradientShift += intGradientStep
             ' The bounds are compared with equality. They must be reachable from the start value
             ' in steps of 5, or the direction never reverses.
             If intCurrentGradientShift = intAbtAminGradientShiftMax Then
-                intGradiantStep = -5
+                intGradientStep = -5
             ElseIf intCurrentGradientShift = intAbtAminGradientShiftMin Then
-                intGradiantStep = 5
+                intGradientStep = 5
             End If
         Catch ex As Exception
             If GS.Level > TraceLevel.Off Then

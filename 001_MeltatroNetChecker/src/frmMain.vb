@@ -146,7 +146,7 @@ Partial Public Class frmMain
     ''' <summary>
     ''' Steps through each cycle of the gradient shift so.
     ''' </summary>
-    Protected intGradiantStep As Integer = 5
+    Protected intGradientStep As Integer = 5
 
     ''' <summary>
     ''' Is used to do the special about animation effect. This is the max that it should be shifted.
