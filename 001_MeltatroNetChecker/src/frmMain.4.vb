@@ -385,11 +385,9 @@ Partial Public Class frmMain
 
     Private Sub tmrTime_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrTime.Tick
         Try
-            Dim MyNow As DateTime
-            MyNow = DateTime.Now
             ' The invariant culture keeps the AM/PM designator and layout fixed whatever the
             ' user's locale is. For example, 15:07:09 shows as "3:07:09 PM".
-            Me.sbrpTime.Text = MyNow.ToString("h:mm:ss tt", DateTimeFormatInfo.InvariantInfo)
+            Me.sbrpTime.Text = DateTime.Now.ToString("h:mm:ss tt", DateTimeFormatInfo.InvariantInfo)
         Catch ex As Exception
             If GS.Level >= TraceLevel.Error Then Trace.WriteLine("Error: " & ex.Message & " Stack Trace: " & ex.StackTrace & " Source: " & ex.Source)
         End Try
